@@ -1,0 +1,4 @@
+Namespace Interfaces
+    Public Interface IResponseInfo
+    End Interface
+End Namespace
