@@ -48,15 +48,15 @@ Namespace DataHelper
         Public ReadOnly Property IndexLastNextPage As Integer
             Get
                 ' Stays 1 when there are no pages. Otherwise it is capped at TotalPages.
-                Dim LastIndexNextPage As Integer = 1
+                Dim IndexLastNextPage_ As Integer = 1
                 If TotalPages <> 0 Then
-                    LastIndexNextPage = (CurrentIndexPage + NumberNextPagesVisible)
-                    If LastIndexNextPage > TotalPages Then
-                        LastIndexNextPage = TotalPages
+                    IndexLastNextPage_ = (CurrentIndexPage + NumberNextPagesVisible)
+                    If IndexLastNextPage_ > TotalPages Then
+                        IndexLastNextPage_ = TotalPages
                     End If
                 End If
 
-                Return LastIndexNextPage
+                Return IndexLastNextPage_
             End Get
         End Property
         Public Sub New()
