@@ -23,8 +23,8 @@ Namespace DataHelper
 
                 If TotalPages_ > 0 Then
                     If TotalItems Mod ItemsPerPage > 0 Then
-                        ' Truncate is needed because CInt rounds 2.5 down to 2 by banker's
-                        ' rounding.
+                        ' Truncate drops the fraction; CInt would round, so 27 items would give
+                        ' 2.7 + 1 = 4 pages.
                         TotalPages_ = Math.Truncate(TotalPages_ + 1)
                     End If
                 End If
